@@ -43,6 +43,8 @@ Public Class frmMain
         BtnManual_Click(sender, e)
     End Sub
     Private Sub CellChange(sender As Object, e As EventArgs) Handles tblMain.CellEndEdit
+        ' Ending the row's edit puts the changed cell into the DataSet, where GetChanges sees it.
+        tblMain.BindingContext(tblMain.DataSource).EndCurrentEdit()
     End Sub
     Private Sub BtnUpdate_Click(sender As Object, e As EventArgs) Handles btnUpdate.Click
         If tblMain.RowCount < 2 OrElse result.GetChanges() Is Nothing Then
