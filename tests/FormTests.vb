@@ -1,7 +1,3 @@
-Imports System.Reflection
-Imports System.Threading
-Imports MySql.Data.MySqlClient
-
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
