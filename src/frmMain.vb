@@ -47,13 +47,13 @@ Public Class frmMain
         tblMain.BindingContext(tblMain.DataSource).EndCurrentEdit()
     End Sub
     Private Sub BtnUpdate_Click(sender As Object, e As EventArgs) Handles btnUpdate.Click
+        ' This commits a cell still being edited so its value reaches the DataSet before the check.
+        tblMain.EndEdit()
         If tblMain.RowCount < 2 OrElse result.GetChanges() Is Nothing Then
             If MsgBox("לא בוצע כל שינוי!", הודעה) Then
                 Exit Sub
             End If
         End If
-        ' This commits a cell still being edited so its value reaches the DataSet before Update.
-        tblMain.EndEdit()
         If UpdateDB(False) Then
             MsgBox("השינויים עודכנו בשרת!", הודעה)
         End If

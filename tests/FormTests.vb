@@ -140,6 +140,12 @@ Public Class FormTests
         form.btnUpdate.PerformClick()
         Assert.Equal({"Question OKCancel: האם אתם בטוחים שברצונכם לשנות את הנתונים בשרת?", "Information OK: השינויים עודכנו בשרת!"}, shown)
         Assert.Equal("uno", FirstName())
+        ' A cell still being edited is saved too.
+        form.tblMain.BeginEdit(False)
+        form.tblMain.EditingControl.Text = "eins"
+        form.btnUpdate.PerformClick()
+        Assert.Equal(4, shown.Count)
+        Assert.Equal("eins", FirstName())
     End Sub
 
     <Fact>
