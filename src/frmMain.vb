@@ -113,6 +113,7 @@ Public Class frmMain
             sqlConnection.Close()
         Catch ex As Exception
             result = Nothing
+            sqlConnection.Close()
             If MsgBox("התקלה הבאה אירעה בעת נסיון החיבור:" & vbCrLf & vbCrLf & ex.Message, תקלה) Then
                 Return False
             End If
