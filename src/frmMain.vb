@@ -34,7 +34,7 @@ Public Class frmMain
         End If
     End Sub
     Private Sub lstTables_DoubleClick(sender As Object, e As EventArgs) Handles lstTables.DoubleClick
-        If lstDB.SelectedIndex = -1 Or lstTables.SelectedIndex = -1 Or Not checkChanges() Then
+        If pbarLoad.Visible OrElse lstDB.SelectedIndex = -1 Or lstTables.SelectedIndex = -1 Or Not checkChanges() Then
             Exit Sub
         End If
         ' Doubling backticks keeps a table name inside one quoted identifier, so a`b becomes
@@ -69,7 +69,8 @@ Public Class frmMain
     ''' dropped, so its unsaved edits are gone.
     ''' </summary>
     Private Function BeforeQuery() As String
-        If Not checkChanges() Then
+        ' The progress bar shows while a query runs; a second one would overwrite its result.
+        If pbarLoad.Visible OrElse Not checkChanges() Then
             Return ""
         End If
         For Each ctrl In grpServer.Controls
