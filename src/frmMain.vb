@@ -34,7 +34,7 @@ Public Class frmMain
         End If
     End Sub
     Private Sub lstTables_DoubleClick(sender As Object, e As EventArgs) Handles lstTables.DoubleClick
-        If pbarLoad.Visible OrElse lstDB.SelectedIndex = -1 Or lstTables.SelectedIndex = -1 Or Not checkChanges() Then
+        If pbarLoad.Visible OrElse lstDB.SelectedIndex = -1 OrElse lstTables.SelectedIndex = -1 OrElse Not checkChanges() Then
             Exit Sub
         End If
         ' Doubling backticks keeps a table name inside one quoted identifier, so a`b becomes
@@ -161,14 +161,17 @@ Public Class frmMain
         Return True
     End Function
     ''' <summary>
-    ''' Returns False only on Cancel or a failed save, and callers abort on False. Answering No lets
-    ''' the caller go on and drop the pending edits.
+    ''' Returns False only on Cancel or a failed save, and callers abort on False. Answering No drops
+    ''' the pending edits and lets the caller go on.
     ''' </summary>
     Private Function checkChanges() As Boolean
         If Not result Is Nothing AndAlso result.GetChanges() IsNot Nothing Then
             Select Case MsgBox("האם לעדכן בשרת את השינויים כפי שבוצעו בטבלה?", שאלה + vbYesNoCancel + vbDefaultButton3)
                 Case MsgBoxResult.Cancel
                     Return False
+                Case MsgBoxResult.No
+                    ' Dropping the edits here keeps a caller that checks again from asking twice.
+                    result.RejectChanges()
                 Case MsgBoxResult.Yes
                     If Not UpdateDB(True) Then
                         Return False
