@@ -115,7 +115,9 @@ Public Class frmMain
         Catch ex As Exception
             result = Nothing
             sqlConnection.Close()
-            If MsgBox("התקלה הבאה אירעה בעת נסיון החיבור:" & vbCrLf & vbCrLf & ex.Message, תקלה) Then
+            ' query runs off the UI thread, so the message box is shown on the UI thread through
+            ' Invoke; a second thread with its own windows can crash Mono's message loop.
+            If Invoke(Function() MsgBox("התקלה הבאה אירעה בעת נסיון החיבור:" & vbCrLf & vbCrLf & ex.Message, תקלה)) Then
                 Return False
             End If
         End Try

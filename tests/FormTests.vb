@@ -51,7 +51,9 @@ Public Class FormTests
             If window IsNot form Then
                 Dim field = Function(name As String) window.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(window)
                 Dim text = field("msgbox_text")
-                shown.Add(If(text Is Nothing, window.Text, field("alert_type").ToString & " " & field("msgbox_buttons").ToString & ": " & text))
+                ' A window of another thread can crash Mono's message loop, so it is marked.
+                Dim mark = If(window.InvokeRequired, "Off the UI thread: ", "")
+                shown.Add(mark & If(text Is Nothing, window.Text, field("alert_type").ToString & " " & field("msgbox_buttons").ToString & ": " & text))
                 window.DialogResult = If(answers.Count > 0, answers.Dequeue(), DialogResult.OK)
                 window.Close()
                 Exit For
