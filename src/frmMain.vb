@@ -7,13 +7,13 @@ Public Class frmMain
             If sender.Text = "" Then
                 Exit Sub
             End If
-            Dim textBox As String = sender.Text
+            Dim entry As String = sender.Text
             ' Removing and then inserting at index 0 keeps the latest entry first and without
             ' duplicates.
-            If sender.Items.Contains(textBox) Then
-                sender.Items.Remove(textBox)
+            If sender.Items.Contains(entry) Then
+                sender.Items.Remove(entry)
             End If
-            sender.Items.Insert(0, textBox)
+            sender.Items.Insert(0, entry)
             sender.SelectedIndex = 0
             If sender.Name = "cbbxManual" Then
                 BtnManual_Click(sender, Nothing)
