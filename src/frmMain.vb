@@ -193,10 +193,7 @@ Public Class frmMain
         ' Await the handler is back on the UI thread, where AfterQuery binds the result.
         Dim success As Boolean = Await Task.Run(Function() query(connString, "SHOW DATABASES;"))
         ' SHOW DATABASES returns one column named Database.
-        If AfterQuery(success, "לא קיימים מסדי נתונים!", lstDB, "Database") Then
-        Else
-            Exit Sub
-        End If
+        AfterQuery(success, "לא קיימים מסדי נתונים!", lstDB, "Database")
     End Sub
     Private Async Sub LstDB_DoubleClick(sender As Object, e As EventArgs) Handles lstDB.DoubleClick
         Dim connString As String = BeforeQuery()
@@ -213,10 +210,7 @@ Public Class frmMain
         Dim success As Boolean = Await Task.Run(Function() query(connString, "SHOW TABLES;"))
         ' SHOW TABLES names its column after the database, so database shop gives column
         ' Tables_in_shop.
-        If AfterQuery(success, "לא קיימות טבלאות במסד זה.", lstTables, "Tables_in_" & lstDB.SelectedValue.ToString) Then
-        Else
-            Exit Sub
-        End If
+        AfterQuery(success, "לא קיימות טבלאות במסד זה.", lstTables, "Tables_in_" & lstDB.SelectedValue.ToString)
     End Sub
     Private Async Sub BtnManual_Click(sender As Object, e As EventArgs) Handles btnManual.Click
         Dim connString As String = BeforeQuery()
@@ -232,9 +226,6 @@ Public Class frmMain
 
         Dim queryStr As String = cbbxManual.Text
         Dim success As Boolean = Await Task.Run(Function() query(connString, queryStr))
-        If AfterQuery(success, "לא קיימים נתונים בטבלה זו.", tblMain, "") Then
-        Else
-            Exit Sub
-        End If
+        AfterQuery(success, "לא קיימים נתונים בטבלה זו.", tblMain, "")
     End Sub
 End Class
