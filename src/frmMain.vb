@@ -123,13 +123,13 @@ Public Class frmMain
         End Try
         Return True
     End Function
-    Private Function AfterQuery(success As Boolean, empty As String, received As Object, column As String) As Boolean
+    Private Function AfterQuery(success As Boolean, emptyMessage As String, received As Object, column As String) As Boolean
         pbarLoad.Visible = False
         If Not success Then
             Return False
         End If
         If result Is Nothing OrElse result.Tables.Count = 0 OrElse result.Tables(0).Rows.Count = 0 Then
-            If MsgBox(empty, הודעה) Then
+            If MsgBox(emptyMessage, הודעה) Then
                 Return False
             End If
         End If
